@@ -90,9 +90,6 @@ Public Class Form1
 		Dim cnt1 As Int32   'ループカウンタ　見栄えナシ
         Dim mojigyo() As String
         Dim moji() As String
-		Dim mojicsvExists As Boolean
-        Dim mojiPath As String
-        Dim mojisr As IO.StreamReader ' ストリームリーダー
         '文字データの読み込み
         Dim str As String = ""
 		str = My.Resources.shumoji
@@ -115,44 +112,10 @@ Public Class Form1
 			mojiDB(10, mojiCount) = moji(10)
 			mojiCount += 1
 		Next
-        '連動アプリのデータの取り込み
-        mojicsvExists = System.IO.File.Exists(my_Path & "\data\ap_list.txt") 'ファイルがあるか無いかのチェック。
-        If mojicsvExists = False Then
-        Else
-            'ファイルが存在する場合の処理。
-            mojiPath = my_Path & "\data\ap_list.txt"
-            mojisr = Nothing
-            mojisr = New IO.StreamReader(mojiPath, System.Text.Encoding.GetEncoding("shift_jis"))
-            mojiCount = 0
-            While mojisr.EndOfStream = False
-                Dim strStream As String = mojisr.ReadLine
-                ' Every line in ap_list.txt needs at least three comma-separated fields, or the
-                ' indexing below throws.
-                moji = strStream.Split(CType(",", Char))
-                ' ReDim Preserve can resize only the last dimension, so apDB is indexed (field,
-                ' row). Field 0 is the display name, 1 the process name and 2 the target passed to
-                ' Process.Start.
-                ReDim Preserve apDB(2, mojiCount)
-                apDB(0, mojiCount) = moji(0)
-                apDB(1, mojiCount) = moji(1)
-                apDB(2, mojiCount) = moji(2)
-                mojiCount += 1
-            End While
-            If (mojisr Is Nothing) = False Then
-                mojisr.Close()
-                mojisr.Dispose()
-            End If
-			' ToolStripComboBox2_TextChanged does nothing until load_start_Flug is set, so ap_Name
-			' is resolved here from the saved display name.
-			ap_Hyoji_Name = My.Settings.apName
-			For cnt1 = 0 To apDB.GetUpperBound(1)
-				If ap_Hyoji_Name = apDB(0, cnt1) Then
-					ap_Name = apDB(1, cnt1)
-					ToolStripComboBox2.Text = apDB(0, cnt1)
-				End If
-				ToolStripComboBox2.Items.Add(apDB(0, cnt1))
-			Next
-        End If
+		' ToolStripComboBox2_TextChanged does nothing until load_start_Flug is set, so ap_Name
+		' is resolved in s_apYomikomi from the saved display name.
+		ap_Hyoji_Name = My.Settings.apName
+		s_apYomikomi()
 		' 割り込みリストビュー見出し
 		ListView1.Columns.Add("登録文章", 300, HorizontalAlignment.Left)
 		' データファイルのリストビューの表示
@@ -211,6 +174,50 @@ Public Class Form1
 		oto_Flug = My.Settings.oto
         startFlug = False
 		load_start_Flug = True
+	End Sub
+	'連動アプリのデータの取り込み（Form3・Form4の保存後にも読み直す）
+	Public Sub s_apYomikomi()
+		Dim mojiCount As Int32
+		Dim cnt1 As Int32
+		Dim moji() As String
+		Dim mojicsvExists As Boolean
+        Dim mojiPath As String
+        Dim mojisr As IO.StreamReader ' ストリームリーダー
+		ToolStripComboBox2.Items.Clear()
+        mojicsvExists = System.IO.File.Exists(my_Path & "\data\ap_list.txt") 'ファイルがあるか無いかのチェック。
+        If mojicsvExists = False Then
+        Else
+            'ファイルが存在する場合の処理。
+            mojiPath = my_Path & "\data\ap_list.txt"
+            mojisr = Nothing
+            mojisr = New IO.StreamReader(mojiPath, System.Text.Encoding.GetEncoding("shift_jis"))
+            mojiCount = 0
+            While mojisr.EndOfStream = False
+                Dim strStream As String = mojisr.ReadLine
+                ' Every line in ap_list.txt needs at least three comma-separated fields, or the
+                ' indexing below throws.
+                moji = strStream.Split(CType(",", Char))
+                ' ReDim Preserve can resize only the last dimension, so apDB is indexed (field,
+                ' row). Field 0 is the display name, 1 the process name and 2 the target passed to
+                ' Process.Start.
+                ReDim Preserve apDB(2, mojiCount)
+                apDB(0, mojiCount) = moji(0)
+                apDB(1, mojiCount) = moji(1)
+                apDB(2, mojiCount) = moji(2)
+                mojiCount += 1
+            End While
+            If (mojisr Is Nothing) = False Then
+                mojisr.Close()
+                mojisr.Dispose()
+            End If
+			For cnt1 = 0 To apDB.GetUpperBound(1)
+				If ap_Hyoji_Name = apDB(0, cnt1) Then
+					ap_Name = apDB(1, cnt1)
+					ToolStripComboBox2.Text = apDB(0, cnt1)
+				End If
+				ToolStripComboBox2.Items.Add(apDB(0, cnt1))
+			Next
+        End If
 	End Sub
 	Private Sub s_yousoFile()
 		Try
