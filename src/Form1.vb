@@ -9,6 +9,12 @@ Public Class Form1
     <DllImport("user32.dll", EntryPoint:="IsIconic")> _
     Public Shared Function IsIconic(ByVal hWnd As IntPtr) As Boolean
     End Function
+	Public Declare Sub keybd_event Lib "user32.dll" (ByVal bVk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As IntPtr) 'キー入力の送信
+	Public Const KEYEVENTF_KEYUP As Integer = 2
+	'仮想キーvkの押下（0）・離す（1）をフォーカスのあるウィンドウに送る
+	Public Sub KeyEvent(ByVal vk As Byte, ByVal upDown As Integer)
+		keybd_event(vk, 0, If(upDown = 0, 0, KEYEVENTF_KEYUP), IntPtr.Zero)
+	End Sub
 	Public load_start_Flug As Boolean = False '画面表示準備status
 	''' <summary>
 	''' Rows 0-11 are hiragana, 12-23 katakana and 24-35 symbols. PictureBox1_Paint walks each block
