@@ -515,9 +515,10 @@ Public Class Form1
 		Label3.Text = CStr(myKasol)
 	End Sub
 	'カーソル関連プロシージャ
-	Private Sub RichTextBox1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBox1.SelectionChanged
+	Private Sub RichTextBox1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBox1.SelectionChanged, RichTextBox1.TextChanged
 		' The cursor is taken from the caret only outside conversion and outside the cursor
-		' routines. Del and BS depend on this because they are sent as keystrokes.
+		' routines. Del and BS depend on this because they are sent as keystrokes; Mono raises no
+		' SelectionChanged when such a keystroke empties the box, so TextChanged runs this too.
 		If kasolFlug <> True Then
 			If kanji_Flug <> True Then
 				myKasol = RichTextBox1.SelectionStart
