@@ -50,7 +50,7 @@ Public Class Form1
 	Public no_app As Boolean ' ユーザーがアプリをアイコン化しているときのエラーメッセージのイベント制御true or false
 	Public strBunrei() As String
 	Public blnKensaku As Boolean 'true:先頭一致検索
-	Dim Gyoselected As Int32
+	Dim Gyoselected As Int32 = -1 '選択行（-1：未選択）
 	Public kanji_False_Flug As Boolean
 	Public clip_Yomi As Boolean ' コピー文章の取り込み取り込みのオン・オフ
 	Public clip_api_flug As Boolean   'コピー文章を取り込み一覧に登録とカットコーピーAPI使用をフラグによって制御
