@@ -8,7 +8,6 @@ Public Class Form2
 		Return Opener.moji_type * 12 + Opener.iX * 4 + Opener.iY
 	End Function
 	Private Sub Form2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-		If Opener Is Nothing Then Exit Sub
 		Dim masu As Single = 30 * Opener.hirituYmin 'マスの大きさ
 		Dim F1 As New System.Drawing.Font("MS UI Gothic", Opener.moji_S)
 		For cnt1 As Integer = 0 To 9
@@ -20,7 +19,6 @@ Public Class Form2
 	Private Sub Form2_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
 		Dim masu As Single = 30 * Opener.hirituYmin
 		Dim mojiNo As Integer = Int(e.Y / masu) * 5 + Int(e.X / masu) + 1
-		If mojiNo < 1 OrElse mojiNo > 10 Then Exit Sub
 		'確定検索の後と漢字の候補表示中は、キーのクリックと同じく確定扱いにする
 		If Opener.kanji_False_Flug = True OrElse Opener.kanji_Flug = True Then
 			Opener.kanji_False_Flug = False

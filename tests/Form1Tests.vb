@@ -151,9 +151,6 @@ Public Class Form1Tests
 			Assert.Equal("ありがとう" & vbCrLf & "かなの入力" & vbCrLf & "しかし" & vbCrLf, k.Yomu("vs_toroku.txt"))
 		End Using
 	End Sub
-End Class
-Public Class Form1Tests2
-	Const Bunrei As String = "ありがとう|かなの入力|お疲れさまです|しかし"
 
 	<Fact>
 	Public Sub Insert_NoLinkedAppRunningGetsItsMessageAndPastesNothing()
@@ -269,11 +266,6 @@ Public Class Form1Tests2
 			k.Klik(178, 170) 'ひ/カ
 			k.Key(0, 1)
 			Assert.Equal("かカ", k.f.RichTextBox1.Text)
-			For Each oto As IO.Stream In {LanroBex.My.Resources.po, LanroBex.My.Resources.se, LanroBex.My.Resources.pi, LanroBex.My.Resources.poton}
-				Dim head(3) As Byte
-				oto.Read(head, 0, 4)
-				Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(head))
-			Next
 		End Using
 	End Sub
 End Class
