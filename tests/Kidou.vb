@@ -25,7 +25,7 @@ Public Class Kidou
 		f.Show()
 		Pump()
 	End Sub
-	Public Sub Kaku(ByVal name As String, ByVal str As String)
+	Private Sub Kaku(ByVal name As String, ByVal str As String)
 		IO.File.WriteAllText(IO.Path.Combine(my_Path, "data", name), str, System.Text.Encoding.GetEncoding("shift_jis"))
 	End Sub
 	Public Function Yomu(ByVal name As String) As String
