@@ -956,7 +956,7 @@ Public Class Form1
 				End If
 			Next
 			For Each p As Process In System.Diagnostics.Process.GetProcesses
-				If ap_path = p.ProcessName Then
+				If ap_path = IO.Path.GetFileName(p.ProcessName) Then
 					'既に起動していても重複の起動はしない
 					p = Nothing
 					If oto_Flug = True Then My.Computer.Audio.Play((My.Resources.pi), AudioPlayMode.WaitToComplete)

@@ -174,20 +174,21 @@ Public Class Form1Tests
 		IO.File.Copy("/bin/sleep", tmp & "lrbx_sleep", True)
 		IO.File.WriteAllText(tmp & "lrbx_kidou", "#!/bin/sh" & vbLf & "exec " & tmp & "lrbx_sleep 30" & vbLf)
 		Process.Start("chmod", "+x " & tmp & "lrbx_kidou").WaitForExit()
-		Using k As New Kidou(Bunrei, "メモ帳,notepad,notepad.exe|テスト," & tmp & "lrbx_sleep," & tmp & "lrbx_kidou")
+		Dim sleeps = Function() Process.GetProcesses().Where(Function(p) IO.Path.GetFileName(p.ProcessName) = "lrbx_sleep").ToArray()
+		Using k As New Kidou(Bunrei, "メモ帳,notepad,notepad.exe|テスト,lrbx_sleep," & tmp & "lrbx_kidou")
 			k.f.oto_Flug = True
 			k.f.ToolStripComboBox2.Text = "メモ帳"
 			k.f.ToolStripButton2.PerformClick()
 			k.f.ToolStripComboBox2.Text = "テスト"
 			k.f.ToolStripButton2.PerformClick()
 			Assert.False(k.f.ToolStripButton2.Enabled)
-			Assert.NotEmpty(Process.GetProcessesByName(tmp & "lrbx_sleep"))
+			Assert.NotEmpty(sleeps())
 			k.f.ToolStripComboBox2.Text = "メモ帳"
 			k.f.ToolStripComboBox2.Text = "テスト"
 			k.f.ToolStripButton2.PerformClick()
-			Assert.Equal({"データファイルがありません", "テスト(" & tmp & "lrbx_sleep)はすでに起動しています"}, k.Messages)
+			Assert.Equal({"データファイルがありません", "テスト(lrbx_sleep)はすでに起動しています"}, k.Messages)
 		End Using
-		For Each p As Process In Process.GetProcessesByName(tmp & "lrbx_sleep")
+		For Each p As Process In sleeps()
 			p.Kill()
 		Next
 	End Sub
