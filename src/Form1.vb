@@ -1268,7 +1268,7 @@ Public Class Form1
 		clip_api_flug = False
 	End Sub
 	Private Sub 貼付けToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 貼付けToolStripMenuItem.Click
-		RichTextBox1.Paste()
+		RichTextBox1.Paste(DataFormats.GetFormat(DataFormats.UnicodeText))
 	End Sub
 	Private Sub 全選択ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 全選択ToolStripMenuItem.Click
 		RichTextBox1.SelectAll()

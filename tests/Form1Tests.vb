@@ -218,20 +218,20 @@ Public Class Form1Tests
 	<Fact>
 	Public Sub BoxMenu_CutCopyPasteSelectAllClearUndo()
 		Using k As New Kidou(Bunrei)
-			k.f.RichTextBox1.Text = "ab"
+			k.f.RichTextBox1.Text = "あな"
 			k.f.全選択ToolStripMenuItem.PerformClick()
-			Assert.Equal("ab", k.f.RichTextBox1.SelectedText)
+			Assert.Equal("あな", k.f.RichTextBox1.SelectedText)
 			k.f.コピーToolStripMenuItem.PerformClick()
-			Assert.Equal("ab", Clipboard.GetText())
+			Assert.Equal("あな", Clipboard.GetText())
 			k.f.RichTextBox1.Select(0, 1)
 			k.f.切取りToolStripMenuItem.PerformClick()
-			Assert.Equal("b", k.f.RichTextBox1.Text)
-			Assert.Equal("a", Clipboard.GetText())
+			Assert.Equal("な", k.f.RichTextBox1.Text)
+			Assert.Equal("あ", Clipboard.GetText())
 			k.f.UndoToolStripMenuItem.PerformClick()
-			Assert.Equal("ab", k.f.RichTextBox1.Text)
+			Assert.Equal("あな", k.f.RichTextBox1.Text)
 			k.f.RichTextBox1.Select(2, 0)
 			k.f.貼付けToolStripMenuItem.PerformClick()
-			Assert.Equal("aba", k.f.RichTextBox1.Text.TrimEnd(vbLf)) 'MonoはRTFの貼り付けに改行を足す
+			Assert.Equal("あなあ", k.f.RichTextBox1.Text)
 			k.f.全文クリアToolStripMenuItem.PerformClick()
 			Assert.Equal("", k.f.RichTextBox1.Text)
 		End Using
