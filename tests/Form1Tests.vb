@@ -205,7 +205,7 @@ Public Class Form1Tests
 			Kidou.Pump(1200)
 			Assert.Empty(k.Messages)
 			Process.Start("xdotool", "windowfocus 1").WaitForExit() 'ほかのアプリがアクティブ
-			Dim xsel As Process = Process.Start(New ProcessStartInfo("xsel", "--clipboard --input") With {.UseShellExecute = False, .RedirectStandardInput = True})
+			Dim xsel As Process = Process.Start(New ProcessStartInfo("xsel", "--clipboard --input --nodetach") With {.UseShellExecute = False, .RedirectStandardInput = True}) '--nodetach: xselをテストの子にしておく（切り離すとinitが遅れて回収するゾンビを、Form1のProcess一覧が拾う）
 			xsel.StandardInput.Write("ほかのアプリの文")
 			xsel.StandardInput.Close()
 			Kidou.Pump(1500)
