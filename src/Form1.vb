@@ -48,7 +48,7 @@ Public Class Form1
     Dim sMojiLength As Int16 '変換後の漢字の長さ
 	Dim henkanmae_bun_Long As Int16 '変換する前の文章の長さ
 	Public no_app As Boolean ' ユーザーがアプリをアイコン化しているときのエラーメッセージのイベント制御true or false
-	Public strBunrei() As String
+	Public strBunrei() As String = {}
 	Public blnKensaku As Boolean 'true:先頭一致検索
 	Dim Gyoselected As Int32 = -1 '選択行（-1：未選択）
 	Public kanji_False_Flug As Boolean
@@ -233,7 +233,7 @@ Public Class Form1
 			Dim boolean_str As IO.StreamReader
 			Dim bunpath As String
 			Dim bunforCnt As Int32
-			' When the file is missing, strBunrei stays Nothing and s_Kensaku returns at once.
+			' When the file is missing or holds no phrase, strBunrei stays empty.
 			' Read errors are swallowed.
 			bunExists = System.IO.File.Exists(my_Path & "\data\" & outSample) 'ファイルがあるか無いかのチェック。
 			If bunExists = False Then
@@ -975,7 +975,7 @@ Public Class Form1
 	
 	Private Sub ToolStripComboBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripComboBox2.TextChanged
 		If load_start_Flug = False Then Exit Sub
-		For cnt1 As Integer = 0 To apDB.GetUpperBound(1)
+		For cnt1 As Integer = 0 To If(apDB Is Nothing, -1, apDB.GetUpperBound(1)) 'ap_list.txtが無いときapDBはNothing
 			If ToolStripComboBox2.Text = apDB(0, cnt1) Then
 				ap_Name = apDB(1, cnt1)
 				ap_Hyoji_Name = apDB(0, cnt1)

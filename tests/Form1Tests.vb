@@ -122,6 +122,11 @@ Public Class Form1Tests
 			Assert.Equal("いつも" & Environment.NewLine & "どうも", k.List()(0).Replace(vbLf, Environment.NewLine))
 			Assert.EndsWith("しかし" & vbCrLf & "いつも" & Chr(1) & "どうも" & vbCrLf, k.Yomu("vs_toroku.txt"))
 		End Using
+		Using k As New Kidou(Nothing) 'vs_toroku.txtがまだない
+			k.f.RichTextBox1.Text = "はじめて"
+			k.f.Button1.PerformClick()
+			Assert.Equal("はじめて" & vbCrLf, k.Yomu("vs_toroku.txt"))
+		End Using
 	End Sub
 
 	<Fact>
@@ -175,6 +180,11 @@ Public Class Form1Tests
 		IO.File.WriteAllText(tmp & "lrbx_kidou", "#!/bin/sh" & vbLf & "exec " & tmp & "lrbx_sleep 30" & vbLf)
 		Process.Start("chmod", "+x " & tmp & "lrbx_kidou").WaitForExit()
 		Dim sleeps = Function() Process.GetProcesses().Where(Function(p) IO.Path.GetFileName(p.ProcessName) = "lrbx_sleep").ToArray()
+		Using k As New Kidou(Bunrei, Nothing) 'ap_list.txtがない
+			k.f.ToolStripComboBox2.Text = "メモ帳"
+			k.f.ToolStripButton2.PerformClick()
+			Assert.Equal({"データファイルがありません"}, k.Messages)
+		End Using
 		Using k As New Kidou(Bunrei, "メモ帳,notepad,notepad.exe|テスト,lrbx_sleep," & tmp & "lrbx_kidou")
 			k.f.oto_Flug = True
 			k.f.ToolStripComboBox2.Text = "メモ帳"

@@ -17,8 +17,8 @@ Public Class Kidou
 		If settei_Reset Then LanroBex.My.MySettings.Default.Reset()
 		my_Path = IO.Path.Combine(IO.Path.GetTempPath(), "LanroBex" & Guid.NewGuid().ToString("N"))
 		IO.Directory.CreateDirectory(IO.Path.Combine(my_Path, "data"))
-		Kaku("vs_toroku.txt", bunrei.Replace("|", vbCrLf) & vbCrLf)
-		Kaku("ap_list.txt", ap.Replace("|", vbCrLf) & vbCrLf)
+		If bunrei IsNot Nothing Then Kaku("vs_toroku.txt", bunrei.Replace("|", vbCrLf) & vbCrLf) 'Nothing：ファイルなし
+		If ap IsNot Nothing Then Kaku("ap_list.txt", ap.Replace("|", vbCrLf) & vbCrLf)
 		Environment.CurrentDirectory = my_Path
 		Timer1.Start()
 		f = LanroBex.My.MyProject.Forms.Form1
