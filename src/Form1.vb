@@ -1090,13 +1090,13 @@ Public Class Form1
                 Exit Sub
             End If
             tSample = RichTextBox1.Text
-            ' Breaks are unified to Environment.NewLine, the form that loaded phrases use, before
-            ' comparing.
+            ' Breaks are unified to Environment.NewLine, the form that loaded phrases use, once
+            ' before comparing, and the phrase is stored in that form.
+            '中の改行を統一
+            tSample = tSample.Replace(vbCrLf, vbLf)
+            tSample = tSample.Replace(vbCr, vbLf)
+            tSample = tSample.Replace(vbLf, System.Environment.NewLine)
             For cnt1 As Int16 = 0 To UBound(strBunrei)
-                '中の改行を統一
-                tSample = tSample.Replace(vbCrLf, System.Environment.NewLine)
-                tSample = tSample.Replace(vbLf, System.Environment.NewLine)
-                tSample = tSample.Replace(vbCr, System.Environment.NewLine)
                 If tSample = strBunrei(cnt1) Then
                     MessageBox.Show("すでに同一文章が登録されています。")
                     Exit Sub
@@ -1108,7 +1108,7 @@ Public Class Form1
             End If
             ' The new phrase goes at the end, which s_Listtenkai shows first.
             ReDim Preserve strBunrei(strBunrei.GetUpperBound(0) + 1)
-            strBunrei(strBunrei.GetUpperBound(0)) = RichTextBox1.Text
+            strBunrei(strBunrei.GetUpperBound(0)) = tSample
             s_Listtenkai()
             s_yousodatahozon()
             MessageBox.Show("<登録しました>")

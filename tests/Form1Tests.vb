@@ -106,6 +106,10 @@ Public Class Form1Tests
 			k.f.Button1.PerformClick()
 			Assert.Equal({"登録文章がありません", "すでに同一文章が登録されています。"}, k.Messages)
 			Assert.Equal(Bunrei.Replace("|", vbCrLf) & vbCrLf, k.Yomu("vs_toroku.txt"))
+			k.f.RichTextBox1.Text = "いつも" & vbCrLf & "どうも" 'コピー取り込みの改行
+			k.f.Button1.PerformClick()
+			k.f.Button1.PerformClick()
+			Assert.Equal({"<登録しました>", "すでに同一文章が登録されています。"}, k.Messages.Skip(3))
 		End Using
 	End Sub
 
