@@ -1163,8 +1163,8 @@ Public Class Form1
 		Dim cnt1 As Int32
 		Dim cnt2 As Int32
 		Try
-			'リストビューの行が選択されていない時
-			If Gyoselected < 0 Then
+			'リストビューの行が選択されていない時（検索や削除で一覧を描き直した後も）
+			If Gyoselected < 0 OrElse ListView1.SelectedIndices.Count = 0 Then
 				MessageBox.Show("削除する行を選択してください")
 				Exit Sub
 			End If
