@@ -230,7 +230,7 @@ Public Class Form1
 			Const outSample As String = "vs_toroku.txt"
 			Dim tSample As String
 			Dim bunExists As Boolean
-			Dim boolean_str As IO.StreamReader
+			Dim bunsr As IO.StreamReader
 			Dim bunpath As String
 			Dim bunforCnt As Int32
 			' When the file is missing or holds no phrase, strBunrei stays empty.
@@ -241,19 +241,19 @@ Public Class Form1
 				bunpath = my_Path & "\data\" & outSample
 				bunforCnt = 0
 				tSample = ""
-				boolean_str = New IO.StreamReader(bunpath, System.Text.Encoding.GetEncoding("shift_jis"))
-				Do Until boolean_str.EndOfStream
+				bunsr = New IO.StreamReader(bunpath, System.Text.Encoding.GetEncoding("shift_jis"))
+				Do Until bunsr.EndOfStream
 					ReDim Preserve strBunrei(bunforCnt)
-					tSample = boolean_str.ReadLine()
+					tSample = bunsr.ReadLine()
 					' Each file line holds one phrase, and Chr(1) marks a line break inside it.
 					' s_yousodatahozon writes the same encoding, and both sides use Shift_JIS.
 					tSample = tSample.Replace(Chr(1), Environment.NewLine)
 					strBunrei(bunforCnt) = tSample
 					bunforCnt = bunforCnt + 1
 				Loop
-				If (boolean_str Is Nothing) = False Then
-					boolean_str.Close()
-					boolean_str.Dispose()
+				If (bunsr Is Nothing) = False Then
+					bunsr.Close()
+					bunsr.Dispose()
 				End If
 				s_Listtenkai()
 			End If
@@ -371,7 +371,7 @@ Public Class Form1
 		End If
 	End Sub
 	Public Sub s_Kaku(ByVal moji As String)
-		Dim OGaawaRichtxt As String = ""
+		Dim HidarigawaRichtxt As String = ""
 		Dim MigigawaRichtxt As String = ""
 		If soNyu_Flug = True Then
 			RichTextBox1.Clear()
@@ -385,12 +385,12 @@ Public Class Form1
 		If myKasol >= 0 Then
 			' myKasol must lie between 0 and the text length, since Substring throws outside that
 			' range.
-			OGaawaRichtxt = RichTextBox1.Text.Substring(0, myKasol) '文字入力カーソル手前の文字配列
+			HidarigawaRichtxt = RichTextBox1.Text.Substring(0, myKasol) '文字入力カーソル手前の文字配列
 			MigigawaRichtxt = RichTextBox1.Text.Substring(myKasol, RichTextBox1.Text.Length - myKasol) '文字入力カーソル開始から末尾までの文字配列
 		Else
 			Exit Sub
 		End If
-		Label2.Text = OGaawaRichtxt
+		Label2.Text = HidarigawaRichtxt
 		Label3.Text = MigigawaRichtxt
 		' An empty key value is entered as a full-width space, so the cursor still advances by
 		' one.
@@ -403,7 +403,7 @@ Public Class Form1
 		' 5.
 		selectKasol_long = selectKasol_long + moji.Length 'RichTextBox1.SelectionLength と同一扱い
 		myKasol = myKasol + moji.Length
-		RichTextBox1.Text = OGaawaRichtxt & moji & MigigawaRichtxt 'テキスト入力
+		RichTextBox1.Text = HidarigawaRichtxt & moji & MigigawaRichtxt 'テキスト入力
 		RichTextBox1.Focus()
 		RichTextBox1.Select(startKasol, selectKasol_long)
 	   	s_Kensaku(RichTextBox1.SelectedText)
@@ -902,7 +902,7 @@ Public Class Form1
 	Public Sub s_Process_chu()
 
 		'プロセスの一覧を取得する
-		Dim moji_nyury_falg As Boolean
+		Dim iconka_Flug As Boolean
 		For Each p As Process In System.Diagnostics.Process.GetProcesses
 			If String.IsNullOrEmpty(p.MainWindowTitle) = False AndAlso ap_Name = p.ProcessName Then
 				' ウィンドウのタイトルがないとき
@@ -914,12 +914,12 @@ Public Class Form1
 					Threading.Thread.Sleep(10)
 					Exit Sub
 				ElseIf CInt(IsIconic(p.MainWindowHandle)) = -1 And ToolStripComboBox3.Text = "手" Then
-					moji_nyury_falg = True
+					iconka_Flug = True
 				End If
 			End If
 			p = Nothing '参照解除
 		Next
-		If moji_nyury_falg = True Then
+		If iconka_Flug = True Then
 			MessageBox.Show(ap_Name + "　が最小化（アイコン化）されています。標準サイズに戻してから挿入を実行ください")
 			no_app = True 'ユーザーがアプリをアイコン化しているときのエラーメッセージのイベント制御
 			Exit Sub
