@@ -104,7 +104,7 @@ Public Class Form1
 		' mojiDB has room for 36 lines.
 		mojigyo = str.Split(CType(vbCrLf, Char)) '改行で配列化
 		For cnt1 = LBound(mojigyo) To UBound(mojigyo)
-			moji = mojigyo(cnt1).Split(CType("#", Char))
+			moji = mojigyo(cnt1).Split("#"c)
 			mojiDB(0, mojiCount) = moji(0)
 			mojiDB(1, mojiCount) = moji(1)
 			mojiDB(2, mojiCount) = moji(2)
@@ -202,7 +202,7 @@ Public Class Form1
                 Dim strStream As String = mojisr.ReadLine
                 ' Every line in ap_list.txt needs at least three comma-separated fields, or the
                 ' indexing below throws.
-                moji = strStream.Split(CType(",", Char))
+                moji = strStream.Split(","c)
                 ' ReDim Preserve can resize only the last dimension, so apDB is indexed (field,
                 ' row). Field 0 is the display name, 1 the process name and 2 the target passed to
                 ' Process.Start.
@@ -451,13 +451,13 @@ Public Class Form1
         ' myKasol.
         If kanji_Flug = True AndAlso sMojiLength > 0 Then
             henkan_kanji_Flug = True
-            RichTextBox1.Select(CInt(henkanji_starKasol), CInt(sMojiLength)) '漢字候補選択時の層候補表示リストビューの有効チェック－選択表示漢字候補選択可能にする
+            RichTextBox1.Select(henkanji_starKasol, sMojiLength) '漢字候補選択時の層候補表示リストビューの有効チェック－選択表示漢字候補選択可能にする
             s_Kensaku(RichTextBox1.SelectedText)
             RichTextBox1.Focus()
-            RichTextBox1.Select(CInt(henkanji_starKasol), CInt(sMojiLength)) 'フォーカスの位置
+            RichTextBox1.Select(henkanji_starKasol, sMojiLength) 'フォーカスの位置
             henkan_kanji_Flug = False
             ' The cursor moves to the end of the converted word, so the next kana follows it.
-            myKasol = CShort(henkanji_starKasol + sMojiLength)
+            myKasol = henkanji_starKasol + sMojiLength
         End If
         '確定時に検索
         kanji_Flug = False
@@ -804,7 +804,7 @@ Public Class Form1
 						'ウィンドウが表示されているとき(隠しウィンドウ対策）
 						'ウィンドウがアイコン化されていないとき
 
-						If CInt(IsIconic(p.MainWindowHandle)) <> -1 Then
+						If IsIconic(p.MainWindowHandle) = False Then
 							ToolStripComboBox2.Text = apDB(0, aCnt)
 							ap_Hyoji_Name = apDB(0, aCnt)
 							ap_Name = apDB(1, aCnt)
@@ -812,7 +812,7 @@ Public Class Form1
 							Threading.Thread.Sleep(100)
 							p = Nothing
 							Application.DoEvents()
-							If oto_Flug = True Then My.Computer.Audio.Play((My.Resources.pi), AudioPlayMode.WaitToComplete)
+							If oto_Flug = True Then My.Computer.Audio.Play(My.Resources.pi, AudioPlayMode.WaitToComplete)
 							Exit Sub  ' 該当あり
 						End If
 					End If
@@ -908,12 +908,12 @@ Public Class Form1
 				' ウィンドウのタイトルがないとき
 				'            ウィンドウが表示されているとき(隠しウィンドウ対策）
 				'            ウィンドウがアイコン化されていないとき
-				If CInt(IsIconic(p.MainWindowHandle)) <> -1 Then
+				If IsIconic(p.MainWindowHandle) = False Then
 					AppActivate(p.MainWindowTitle)
 					p = Nothing
 					Threading.Thread.Sleep(10)
 					Exit Sub
-				ElseIf CInt(IsIconic(p.MainWindowHandle)) = -1 And ToolStripComboBox3.Text = "手" Then
+				ElseIf IsIconic(p.MainWindowHandle) = True And ToolStripComboBox3.Text = "手" Then
 					iconka_Flug = True
 				End If
 			End If
@@ -959,7 +959,7 @@ Public Class Form1
 				If ap_path = IO.Path.GetFileName(p.ProcessName) Then
 					'既に起動していても重複の起動はしない
 					p = Nothing
-					If oto_Flug = True Then My.Computer.Audio.Play((My.Resources.pi), AudioPlayMode.WaitToComplete)
+					If oto_Flug = True Then My.Computer.Audio.Play(My.Resources.pi, AudioPlayMode.WaitToComplete)
 					MessageBox.Show(ToolStripComboBox2.Text + "(" + ap_path + ")はすでに起動しています")
 					Exit Sub
 				End If
@@ -1042,7 +1042,7 @@ Public Class Form1
                 startKasol = startKasol - 1
             End If
 			myKasol = startKasol + selectKasol_long
-			RichTextBox1.Text = RichTextBox1.Text.Remove(CInt(myKasol), 1)
+			RichTextBox1.Text = RichTextBox1.Text.Remove(myKasol, 1)
 			RichTextBox1.Select(startKasol, selectKasol_long)
             ' Val reads the number in front of 件 in the count label.
             If Val(Label7.Text) < UBound(strBunrei) Then '検索時条件を戻した時
@@ -1134,7 +1134,7 @@ Public Class Form1
 					Bunrei = Bunrei + ","
 				End If
 				Bunrei_select = ListView1.SelectedItems(dbCnt).SubItems(0).Text
-				Gyoselected = (ListView1.SelectedIndices.Item(dbCnt))
+				Gyoselected = ListView1.SelectedIndices.Item(dbCnt)
 				ListView1.SelectedItems(dbCnt).BackColor = Color.Aqua
 			Next
 			If Bunrei_select = "" Then Exit Sub
