@@ -97,8 +97,7 @@ Public Class Form1
         Dim mojigyo() As String
         Dim moji() As String
         '文字データの読み込み
-        Dim str As String = ""
-		str = My.Resources.shumoji
+        Dim str As String = My.Resources.shumoji
 		' CType of vbCrLf to Char keeps only the carriage return, so the resource is split on CR
 		' and each later line keeps its leading LF. Each line needs 11 '#'-separated fields, and
 		' mojiDB has room for 36 lines.
@@ -414,7 +413,6 @@ Public Class Form1
 		kasolFlug = False 'ー＞"カーソル関連のプロシージャ実行完了"
 	End Sub
 	Public Sub s_Kensaku(ByVal selectMoji As String)
-        Dim strWrk As String
         If IsNothing(strBunrei) = True Then
             Exit Sub
         End If
@@ -433,8 +431,7 @@ Public Class Form1
 			Next
 		Else
 			For cnt1 As Integer = UBound(strBunrei) To 0 Step -1
-				strWrk = strBunrei(cnt1)
-				If strWrk.StartsWith(selectMoji) = True Then
+				If strBunrei(cnt1).StartsWith(selectMoji) = True Then
 					ListView1.Items.Add(strBunrei(cnt1))
 				End If
 			Next
@@ -840,9 +837,7 @@ Public Class Form1
 			' While this flag is set, OnClipBoardChanged ignores the clipboard writes below, and a
 			' second press returns at the top. Both the success path and the Catch clear it.
 			clip_api_flug = True
-			Dim bun_item_vs As String = ""
-			Dim bun_item As String = ""
-			bun_item = RichTextBox1.Text
+			Dim bun_item As String = RichTextBox1.Text
 			' CRLF is replaced before LF and CR, so one CRLF counts as one break and not two.
 			bun_item = bun_item.Replace(vbCrLf, Chr(1))
 			bun_item = bun_item.Replace(vbLf, Chr(1))
@@ -964,7 +959,7 @@ Public Class Form1
 					Exit Sub
 				End If
 			Next
-			Dim p2 As Process = System.Diagnostics.Process.Start(ap_hyoji)
+			System.Diagnostics.Process.Start(ap_hyoji)
             ' The button stays disabled until the combo text changes again.
             ToolStripButton2.Enabled = False ' 起動禁止（同一アプリの重複起動防止）
             Threading.Thread.Sleep(1000)
