@@ -492,9 +492,9 @@ Public Class Form1
 		'変換キー
 		kanji_Flug = True	  '"漢字の選択実行"
 		Application.DoEvents()
-		KeyEvent(&H1C, 0)
+		KeyEvent(Keys.IMEConvert, 0)
 		System.Threading.Thread.Sleep(2)
-		KeyEvent(&H1C, 1)
+		KeyEvent(Keys.IMEConvert, 1)
 		System.Threading.Thread.Sleep(10)
 		Label1.Text = CStr(startKasol)
 		Label2.Text = CStr(selectKasol_long)
@@ -853,25 +853,25 @@ Public Class Form1
                     Clipboard.Clear()
 					Clipboard.SetText(Bunrei(bunCnt))
                     '---CTRL
-                    KeyEvent(&H11, 0)
+                    KeyEvent(Keys.ControlKey, 0)
                     System.Threading.Thread.Sleep(5)
                     '-----------
-                    KeyEvent(&H56, 0)
+                    KeyEvent(Keys.V, 0)
                     System.Threading.Thread.Sleep(5)
-                    KeyEvent(&H56, 1)
+                    KeyEvent(Keys.V, 1)
                     System.Threading.Thread.Sleep(5)
                     '---CTRL
-                    KeyEvent(&H11, 1)
+                    KeyEvent(Keys.ControlKey, 1)
                     '-----------
                     System.Threading.Thread.Sleep(200)
                 End If
                 If bunCnt <> Bunrei.GetUpperBound(0) Then
                     '---ENTER
-                    KeyEvent(&HD, 0)
+                    KeyEvent(Keys.Enter, 0)
                     '-----------
                     System.Threading.Thread.Sleep(5)
                     '---ENTER
-                    KeyEvent(&HD, 1)
+                    KeyEvent(Keys.Enter, 1)
                     '-----------
                     System.Threading.Thread.Sleep(200)
                 End If
@@ -991,16 +991,16 @@ Public Class Form1
 	''' </summary>
 	Private Sub s_Delete()
 		RichTextBox1.Focus()
-		KeyEvent(&H2E, 0)
+		KeyEvent(Keys.Delete, 0)
 		System.Threading.Thread.Sleep(1)
-		KeyEvent(&H2E, 1)
+		KeyEvent(Keys.Delete, 1)
 		System.Threading.Thread.Sleep(10)
 	End Sub
 	Private Sub s_Bs()
 		RichTextBox1.Focus()
-		KeyEvent(&H8, 0)
+		KeyEvent(Keys.Back, 0)
 		System.Threading.Thread.Sleep(1)
-		KeyEvent(&H8, 1)
+		KeyEvent(Keys.Back, 1)
 		System.Threading.Thread.Sleep(10)
 	End Sub
 	Private Sub s_Retern()
@@ -1011,9 +1011,9 @@ Public Class Form1
 		selectKasol_long = 0
 		RichTextBox1.Select(startKasol, selectKasol_long)								'確定の位置
 		RichTextBox1.Focus()
-		KeyEvent(&HD, 0)
+		KeyEvent(Keys.Enter, 0)
 		System.Threading.Thread.Sleep(1)
-		KeyEvent(&HD, 1)
+		KeyEvent(Keys.Enter, 1)
 		System.Threading.Thread.Sleep(10)
 		Label1.Text = CStr(startKasol)
 		Label2.Text = CStr(selectKasol_long)
