@@ -21,7 +21,7 @@ Public Class Form1
 	''' column by column, so column c, row r is block start + c*4 + r. Example: katakana column 2,
 	''' row 1 is 12 + 8 + 1 = 21.
 	''' </summary>
-	Public mojiDB(10, 35) As String '文字データ配列　（１０列の項目で５０サウンドのデータ）
+	Public mojiDB(10, 35) As String '文字データ配列　（１０列の項目で５０音のデータ）
 	Public ko_form_ichi_x As Integer	'カーソル位置　N
 	Public ko_form_ichi_y As Integer	'カーソル位置　N
 	Public h As Integer, w As Integer 'デスクトップの高さと幅
