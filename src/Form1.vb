@@ -1179,7 +1179,6 @@ Public Class Form1
                     End If
                     For cnt2 = cnt1 To UBound(strBunrei) - 1
                         strBunrei(cnt2) = strBunrei(cnt2 + 1)
-                        strBunrei(cnt2) = strBunrei(cnt2 + 1)
                     Next
                     Exit For
                 End If
