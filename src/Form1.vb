@@ -50,7 +50,7 @@ Public Class Form1
 	Public no_app As Boolean ' ユーザーがアプリをアイコン化しているときのエラーメッセージのイベント制御true or false
 	Public strBunrei() As String = {}
 	Public blnKensaku As Boolean 'true:先頭一致検索
-	Dim Gyoselected As Int32 = -1 '選択行（-1：未選択）
+	Dim Gyoselected As Int32
 	Public kanji_False_Flug As Boolean
 	Public clip_Yomi As Boolean ' コピー文章の取り込み取り込みのオン・オフ
 	Public clip_api_flug As Boolean   'コピー文章を取り込み一覧に登録とカットコーピーAPI使用をフラグによって制御
@@ -1159,7 +1159,7 @@ Public Class Form1
 		Dim cnt2 As Int32
 		Try
 			'リストビューの行が選択されていない時（検索や削除で一覧を描き直した後も）
-			If Gyoselected < 0 OrElse ListView1.SelectedIndices.Count = 0 Then
+			If ListView1.SelectedIndices.Count = 0 Then
 				MessageBox.Show("削除する行を選択してください")
 				Exit Sub
 			End If
